@@ -123,12 +123,14 @@ Public Class fo_evc
 
         index_checksum = 0
         On Error Resume Next
+        ' Mono never raises SerialPort.DataReceived, so there each tick reads the port itself.
+        If SerialPort1.IsOpen And Type.GetType("Mono.Runtime") IsNot Nothing Then SerialPort1_DataReceived(SerialPort1, Nothing)
         ' One telegram per tick (50 ms). The read index trails the write index set in
         ' SerialPort1_DataReceived.
         If count_read < count_tel Then
-            ' The sum of bytes 0 to 12 is kept in 0..255 and must equal byte 13. For example 0xA5
-            ' + 0x5A = 0xFF, and adding 0x03 gives 0x102, which is reduced to 0x02.
-            For i = 0 To 12
+            ' The sum of bytes 2 to 12, skipping the A5 5A header as in the sent commands, is kept
+            ' in 0..255 and must equal byte 13. For example 0xFF + 0xF8 = 0x1F7, reduced to 0xF7.
+            For i = 2 To 12
                 index_checksum = index_checksum + buffer(count_read, i)
                 If index_checksum > 255 Then
                     index_checksum = index_checksum - 256
@@ -297,11 +299,11 @@ Public Class fo_evc
         count_wait = 1
 
         If SerialPort1.BytesToRead > 0 Then
-            For i = 0 To SerialPort1.BytesToRead - 1
+            For i = 0 To SerialPort1.BytesToRead \ (mode_sp + 1) - 1
                 data_rx = SerialPort1.ReadByte
 
                 ' In ASCII mode every byte arrives as two hex characters and both are read in one
-                ' step, so the loop consumes two bytes per pass. Only '0'-'9' and 'A'-'F' are
+                ' step, so the loop consumes two bytes per pass and makes half as many passes. Only '0'-'9' and 'A'-'F' are
                 ' mapped; for example "F7" gives 15 * 16 + 7 = 247.
                 If mode_sp = 1 Then
                     If data_rx >= 65 And data_rx <= 70 Then

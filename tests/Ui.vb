@@ -48,3 +48,28 @@ Public Module Ui
         Return condition()
     End Function
 End Module
+
+Public Module Program
+    ''' <summary>The main window's default instance, as the program's modules reach it.</summary>
+    Friend ReadOnly Property Evc As fo_evc
+        Get
+            Return Global.SOLLAREN.My.MyProject.Forms.fo_evc
+        End Get
+    End Property
+
+    ''' <summary>Shows the main window with the port closed and the given address and mode.</summary>
+    Friend Function Closed(Optional address As String = "0", Optional ascii As Integer = 0) As fo_evc
+        Evc.Show()
+        If Evc.cmb_sp_open.SelectedIndex <> 1 Then Evc.cmb_sp_open.SelectedIndex = 1
+        Evc.cmb_sp_com.SelectedIndex = 0
+        Evc.cmb_sp_ascii.SelectedIndex = ascii
+        Evc.txt_address.Text = address
+        Return Evc
+    End Function
+
+    ''' <summary>Opens COM1 as the user does, through the open/close list.</summary>
+    Friend Function Opened(Optional address As String = "0", Optional ascii As Integer = 0) As fo_evc
+        Closed(address, ascii).cmb_sp_open.SelectedIndex = 0
+        Return Evc
+    End Function
+End Module
