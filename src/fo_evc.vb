@@ -126,8 +126,8 @@ Public Class fo_evc
         ' Mono never raises SerialPort.DataReceived, so there each tick reads the port itself.
         If SerialPort1.IsOpen And Type.GetType("Mono.Runtime") IsNot Nothing Then SerialPort1_DataReceived(SerialPort1, Nothing)
         ' One telegram per tick (50 ms). The read index trails the write index set in
-        ' SerialPort1_DataReceived.
-        If count_read < count_tel Then
+        ' SerialPort1_DataReceived, and both wrap from row 49 to row 1.
+        If count_read <> count_tel Then
             ' The sum of bytes 2 to 12, skipping the A5 5A header as in the sent commands, is kept
             ' in 0..255 and must equal byte 13. For example 0xFF + 0xF8 = 0x1F7, reduced to 0xF7.
             For i = 2 To 12
@@ -281,13 +281,14 @@ Public Class fo_evc
                         End If
                     Next i
                 End If
-                ' Zeroed start bytes mark the row as free for SerialPort1_DataReceived after wrap.
-                For i = 0 To 13
-                    buffer(count_read, i) = 0
-                Next i
                 tx_str_old = tx_str
             End If
+            ' Zeroed start bytes mark the row as free for SerialPort1_DataReceived after wrap.
+            For i = 0 To 13
+                buffer(count_read, i) = 0
+            Next i
             count_read = count_read + 1
+            If 50 = count_read Then count_read = 1
         End If
     End Sub
 
@@ -341,11 +342,10 @@ Public Class fo_evc
                     If 14 = count_rcv Then
                         count_tel = count_tel + 1
                         count_rcv = 0
-                        ' On wrap both the write and the read index restart at row 1. Rows Timer1
-                        ' has not read yet are dropped, and row 0 is used only on the first pass.
+                        ' On wrap the write index restarts at row 1, where Timer1's read index
+                        ' follows it, and row 0 is used only on the first pass.
                         If 50 = count_tel Then
                             count_tel = 1
-                            count_read = 1
                         End If
                     End If
                 Else

@@ -70,6 +70,14 @@ Public Class SerialLinkTests
                        Dim log = File.ReadAllLines("EVC_LOG.txt").Skip(logged).ToArray()
                        Assert.Equal(2, log.Length)
                        Assert.All(log, Sub(line) Assert.StartsWith(Gateway.Spaced(good), line))
+                       ' Past the receive buffer's 49 rows, no telegram is lost where it wraps.
+                       For batch = 0 To 5
+                           For n = 0 To 9
+                               gw.Send(Gateway.Telegram(5, batch, n, 0, 0, 0, 0, 0, 0, 0, 0))
+                           Next
+                           Ui.WaitFor(Function() False, 700)
+                       Next
+                       Assert.Equal(logged + 62, File.ReadAllLines("EVC_LOG.txt").Length)
                        evc.cmb_sp_open.SelectedIndex = 1
                    End Using
                End Sub)
