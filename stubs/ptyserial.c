@@ -1,12 +1,14 @@
-/* Stand-in for a serial port's modem-control lines, preloaded (LD_PRELOAD) into Mono.
+/* Stand-in for a serial port's modem-control lines and parity, preloaded (LD_PRELOAD) into Mono.
  * A pseudo-terminal has no such lines: TIOCMGET, TIOCMSET, TIOCMBIS and TIOCMBIC fail on it with
  * ENOTTY, and Mono's SerialPort.Open() gives up. Where the real call fails so, this answers with
- * success (TIOCMGET: no line raised), so a pseudo-terminal from socat serves as the COM port. */
+ * success (TIOCMGET: no line raised), so a pseudo-terminal from socat serves as the COM port.
+ * Nor does it take parity: tcsetattr with PARENB fails with EINVAL, so that is set without it. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <errno.h>
 #include <stdarg.h>
 #include <sys/ioctl.h>
+#include <termios.h>
 
 int ioctl(int fd, unsigned long request, ...)
 {
@@ -23,6 +25,20 @@ int ioctl(int fd, unsigned long request, ...)
         if (request == TIOCMGET)
             *(int *)arg = 0;
         return 0;
+    }
+    return result;
+}
+
+int tcsetattr(int fd, int actions, const struct termios *settings)
+{
+    static int (*real_tcsetattr)(int, int, const struct termios *);
+    if (!real_tcsetattr)
+        real_tcsetattr = (int (*)(int, int, const struct termios *))dlsym(RTLD_NEXT, "tcsetattr");
+    int result = real_tcsetattr(fd, actions, settings);
+    if (result == -1 && errno == EINVAL && (settings->c_cflag & PARENB)) {
+        struct termios plain = *settings;
+        plain.c_cflag &= ~(PARENB | PARODD);
+        result = real_tcsetattr(fd, actions, &plain);
     }
     return result;
 }

@@ -51,6 +51,7 @@ Public Class Gateway
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        Evc.SerialPort1.Close()
         port.Close()
         socat.Kill()
         socat.WaitForExit()

@@ -44,7 +44,6 @@ Public Class SerialLinkTests
                        Assert.True(Ui.WaitFor(Function() Not evc.bt_send_set.Enabled, 4000))
                        Assert.True(evc.rb_Gateway.Checked)
                        Assert.False(evc.rb_Filter.Enabled)
-                       evc.cmb_sp_open.SelectedIndex = 1
                    End Using
                End Sub)
     End Sub
@@ -78,7 +77,6 @@ Public Class SerialLinkTests
                            Ui.WaitFor(Function() False, 700)
                        Next
                        Assert.Equal(logged + 62, File.ReadAllLines("EVC_LOG.txt").Length)
-                       evc.cmb_sp_open.SelectedIndex = 1
                    End Using
                End Sub)
     End Sub
@@ -92,7 +90,6 @@ Public Class SerialLinkTests
                        gw.Send(Encoding.ASCII.GetBytes(Gateway.Spaced(Gateway.Telegram(0, &H98, &HB1, 2, 3, 4, 0, 0, 0, 0, 0)).Replace(" ", "")))
                        Assert.Equal("A55AFFF8000000000000000000F700", Encoding.ASCII.GetString(gw.Take(30)))
                        Assert.Equal("B1020304", evc.lbl_ID.Text)
-                       evc.cmb_sp_open.SelectedIndex = 1
                    End Using
                End Sub)
     End Sub
@@ -111,7 +108,6 @@ Public Class SerialLinkTests
                        evc.cb_repeat.Checked = False
                        evc.bt_send_set.PerformClick()
                        Assert.Equal("A5 5A FF FF 00 00 00 00 00 00 00 00 00 FE 03", gw.TakeSpaced(15))
-                       evc.cmb_sp_open.SelectedIndex = 1
                    End Using
                End Sub)
     End Sub

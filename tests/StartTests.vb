@@ -2,6 +2,7 @@ Public Class StartTests
     <Fact>
     Public Sub MainWindowStartsWithPortClosed()
         Ui.Run(Sub()
+                   Global.SOLLAREN.My.MyProject.Forms.fo_evc = Nothing
                    Dim state As String = Nothing
                    Dim look As EventHandler = Sub()
                                                   Dim seen = Application.OpenForms.OfType(Of fo_evc).FirstOrDefault()
