@@ -362,7 +362,7 @@ Public Class fo_evc
         count_wait = 0
     End Sub
 
-    Private Sub txt_address_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
+    Private Sub txt_address_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txt_address.KeyPress
         Select Case Asc(e.KeyChar)
             Case Asc("0") To Asc("9"), 8, 13
                 '0_9, Backspace, Enter zulassen
@@ -372,7 +372,7 @@ Public Class fo_evc
         End Select
 
         'Eingabe begrenzen auf 255
-        If txt_address.Text > "255" Then
+        If Val(txt_address.Text) > 255 Then
             txt_address.Text = "255"
         End If
     End Sub

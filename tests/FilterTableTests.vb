@@ -65,26 +65,26 @@ Public Class FilterTableTests
 
                        ' Learn by the sensor's button: the wait dialog until the 253 reply.
                        Dim waiting As String = Nothing
-                       During(Sub()
+                       Ui.During(Sub()
                                   Assert.Equal("A5 5A FF FD 05 07 00 00 00 00 00 00 00 08 00", gw.TakeSpaced(15))
                                   waiting = Application.OpenForms.OfType(Of fo_state).Single().lb_state.Text
                                   gw.Send(Gateway.Telegram(0, 255, 253, 5, 7, &H11, &H22, &H33, &H44, 0, 0))
                               End Sub)
                        Bt_learn_sensor(5).PerformClick()
                        Application.OpenForms.OfType(Of fo_learn).Single().OK_Button.PerformClick()
-                       Assert.Null(failed)
+                       Assert.Null(Ui.Failed)
                        Assert.Equal(str_state(7), waiting)
                        Assert.Equal("11223344 7", Lb_sensorID(5).Text & " " & Lb_Org(5).Text)
                        Assert.False(Application.OpenForms.OfType(Of fo_learn).Any() Or Application.OpenForms.OfType(Of fo_state).Any())
 
                        ' Cancel in the wait dialog stops the learning and closes both dialogs.
-                       During(Sub()
+                       Ui.During(Sub()
                                   gw.Take(15)
                                   Application.OpenForms.OfType(Of fo_state).Single().Cancel_Button.PerformClick()
                               End Sub)
                        Bt_learn_sensor(6).PerformClick()
                        Application.OpenForms.OfType(Of fo_learn).Single().OK_Button.PerformClick()
-                       Assert.Null(failed)
+                       Assert.Null(Ui.Failed)
                        Assert.Equal("A6 01 9C 00", gw.TakeSpaced(4))
                        Assert.False(Application.OpenForms.OfType(Of fo_learn).Any() Or Application.OpenForms.OfType(Of fo_state).Any())
 
@@ -96,21 +96,5 @@ Public Class FilterTableTests
                        Assert.True(Ui.WaitFor(Function() Lb_sensorID(2).Text = "00000000" And Lb_Org(2).Text = "0"))
                    End Using
                End Sub)
-    End Sub
-
-    Private Shared failed As Exception
-
-    ''' <summary>Runs the step once, from the message loop of the modal dialog that opens next.</summary>
-    Private Shared Sub During(body As Action)
-        Dim tick As New Timer With {.Interval = 100}
-        AddHandler tick.Tick, Sub()
-                                  tick.Stop()
-                                  Try
-                                      body()
-                                  Catch ex As Exception
-                                      failed = ex
-                                  End Try
-                              End Sub
-        tick.Start()
     End Sub
 End Class

@@ -47,6 +47,32 @@ Public Module Ui
         Loop While clock.ElapsedMilliseconds < ms
         Return condition()
     End Function
+
+    ''' <summary>What the last During step threw, if anything.</summary>
+    Public Failed As Exception
+
+    ''' <summary>Runs the step once, from the message loop of the modal dialog that opens next.</summary>
+    Public Sub During(body As Action)
+        Failed = Nothing
+        Dim tick As New Windows.Forms.Timer With {.Interval = 100}
+        AddHandler tick.Tick, Sub()
+                                  tick.Stop()
+                                  Try
+                                      body()
+                                  Catch ex As Exception
+                                      Failed = ex
+                                  End Try
+                              End Sub
+        tick.Start()
+    End Sub
+
+    ''' <summary>Types the characters into the control as the keyboard does, one WM_CHAR each.</summary>
+    Public Sub Type(box As Control, keys As String)
+        Dim wndProc = GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        For Each key In keys
+            wndProc.Invoke(box, {Message.Create(box.Handle, &H102, New IntPtr(AscW(key)), IntPtr.Zero)})
+        Next
+    End Sub
 End Module
 
 Public Module Program
