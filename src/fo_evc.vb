@@ -304,8 +304,8 @@ Public Class fo_evc
                 data_rx = SerialPort1.ReadByte
 
                 ' In ASCII mode every byte arrives as two hex characters and both are read in one
-                ' step, so the loop consumes two bytes per pass and makes half as many passes. Only '0'-'9' and 'A'-'F' are
-                ' mapped; for example "F7" gives 15 * 16 + 7 = 247.
+                ' step, so the loop consumes two bytes per pass and makes half as many passes.
+                ' Only '0'-'9' and 'A'-'F' are mapped; for example "F7" gives 15 * 16 + 7 = 247.
                 If mode_sp = 1 Then
                     If data_rx >= 65 And data_rx <= 70 Then
                         tx_bte = (data_rx - 55) * 16
