@@ -30,6 +30,7 @@ Public Class FilterTableTests
                        Assert.True(evc.gp_filter.Visible And Not evc.lb_receive.Visible)
                        Assert.Equal("A5 5A FF FA 00 00 00 00 00 00 00 00 00 F9 00", requests(0))
                        Assert.Equal("A5 5A FF FA 0A 00 00 00 00 00 00 00 00 03 00", requests(10))
+                       Assert.Equal(Enumerable.Range(0, 32).Select(Function(k) Gateway.Spaced(Gateway.Telegram(255, 250, k, 0, 0, 0, 0, 0, 0, 0, 0)) & " 00"), requests)
                        Assert.Equal(Enumerable.Range(0, 32).Select(Function(k) k.ToString("X8") & " 5"),
                                     Enumerable.Range(0, 32).Select(Function(k) Lb_sensorID(k).Text & " " & Lb_Org(k).Text))
                        Assert.True(Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of fo_state).Any()))
