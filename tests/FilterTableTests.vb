@@ -2,6 +2,7 @@ Public Class FilterTableTests
     ''' <summary>
     ''' Opens the port with Even parity (Timer2 then polls every 200 ms), answers the ID request, a
     ''' settings reply in filter mode and each slot request with Org 5 and the slot as sensor ID.
+    ''' A slot whose reply comes late is asked for again, so each request gets the slot it names.
     ''' </summary>
     Private Shared Function FilterTable(gw As Gateway, Optional requests As List(Of String) = Nothing) As fo_evc
         Dim evc = Closed()
@@ -11,12 +12,14 @@ Public Class FilterTableTests
         gw.Send(Gateway.Telegram(0, &H98, 1, 2, 3, 4, 0, 0, 0, 0, 0))
         gw.Take(15)
         gw.Send(Gateway.Telegram(0, 255, 248, 0, 0, 0, 0, 0, 0, 0, 0))
-        For slot = 0 To 31
+        Dim slot = -1
+        Do While slot < 31
             Dim request = gw.TakeSpaced(15)
-            requests?.Add(request)
-            If slot = 0 Then Assert.Equal(str_state(0), Application.OpenForms.OfType(Of fo_state).Single().lb_state.Text)
+            If slot = -1 Then Assert.Equal(str_state(0), Application.OpenForms.OfType(Of fo_state).Single().lb_state.Text)
+            slot = Convert.ToInt32(request.Substring(12, 2), 16)
+            If requests IsNot Nothing AndAlso Not requests.Contains(request) Then requests.Add(request)
             gw.Send(Gateway.Telegram(0, 255, 250, slot, 5, 0, 0, 0, slot, 0, 0))
-        Next
+        Loop
         Ui.WaitFor(Function() Lb_sensorID(31).Text = "0000001F")
         Return evc
     End Function
