@@ -107,14 +107,15 @@ Public Class fo_TCM
         IDB1_int = Val("&H" + IDB1)
         IDB0_int = Val("&H" + IDB0)
 
-        ' If the low ID byte plus the offset exceeds 255, the low byte is held at FF and the
-        ' excess over 255 moves to the next byte. This repeats up the bytes, and if DB3 also
-        ' overflows, all four bytes become FF. Example: IDB0 F0 (240) plus offset 20 (32) gives
-        ' 272, so IDB0 becomes FF and IDB1 increases by 17.
-        If IDB0_int + Val("&H" + IDB0_Eingabe) > 255.0 Then
+        ' The offset is decimal, as txt_id takes it and caps it at 127. If the low ID byte plus
+        ' the offset exceeds 255, the low byte is held at FF and the excess over 255 moves to the
+        ' next byte. This repeats up the bytes, and if DB3 also overflows, all four bytes become
+        ' FF. Example: IDB0 F0 (240) plus offset 32 gives 272, so IDB0 becomes FF and IDB1
+        ' increases by 17.
+        If IDB0_int + Val(IDB0_Eingabe) > 255.0 Then
             Dim Ueberlauf As Integer
 
-            Ueberlauf = IDB0_int + Val("&H" + IDB0_Eingabe) - 255
+            Ueberlauf = IDB0_int + Val(IDB0_Eingabe) - 255
 
             IDB0_int = &HFF
 
@@ -145,7 +146,7 @@ Public Class fo_TCM
                 IDB1_int = IDB1_int + Ueberlauf
             End If
         Else
-            IDB0_int = IDB0_int + Val("&H" + IDB0_Eingabe)
+            IDB0_int = IDB0_int + Val(IDB0_Eingabe)
         End If
 
         ' Every byte is at most FF at this point. A value below 16 gets a leading zero, so the ID

@@ -48,7 +48,7 @@ Public Class DialogTests
                        evc.bt_send_tcm.PerformClick()
                        Assert.Null(Ui.Failed)
                        Assert.Equal({Gateway.Spaced(Gateway.Telegram(&H6B, 7, 1, 0, 3, &HFF, 1, 2, 3, &HF5, 0)) & " 00",
-                                     Gateway.Spaced(Gateway.Telegram(&H6B, 7, 1, 0, 3, &HFF, 1, &H1E, &HFF, &HFF, 0)) & " 00"}, sent)
+                                     Gateway.Spaced(Gateway.Telegram(&H6B, 7, 1, 0, 3, &HFF, 1, 2, &H73, &HFF, 0)) & " 00"}, sent)
                        Assert.Equal({"OK", "Error"}, shown)
                    End Using
                End Sub)
