@@ -68,7 +68,9 @@ Public Class fo_state
             Cancel_Button.Visible = False
 
         ElseIf g_ui_state_index = 7 Then
+            progress_bar_state.Visible = False
             OK_Button.Visible = False
+            Cancel_Button.Visible = True
         End If
     End Sub
 
