@@ -196,9 +196,15 @@ Module m_language
             Exit Function
         Else
 
-            ' English is the fallback for every culture not matched above. This branch does not
-            ' assign str_text(2) or str_text(11) to str_text(15), so those slots keep their
-            ' earlier contents.
+            ' English is the fallback for every culture not matched above.
+            str_text(2) = "No connection established between the device and the PC!"
+            str_text(11) = "Analog output"
+            str_text(12) = "Digital output"
+            str_text(13) = "Cooling off"
+            str_text(14) = "Frost protection / Cooling off"
+            str_text(15) = "Wrong version."
+
+
             str_main(0) = "Apply"
             str_main(1) = "Read out"
             str_main(2) = "Monitor"
