@@ -187,6 +187,10 @@ Public Class fo_evc
                             f_set_gateway()
                         Else
                             rb_Gateway.Checked = True
+                            ' Removed controls keep their window handles until disposed.
+                            For Each old As Control In New Collections.ArrayList(gp_filter.Controls)
+                                old.Dispose()
+                            Next
                             gp_filter.Controls.Clear()
                             gp_filter.Visible = False
                             lb_receive.Visible = True
@@ -380,6 +384,9 @@ Public Class fo_evc
     Function f_set_gateway() As Byte
         Dim i As Integer
 
+        For Each old As Control In New Collections.ArrayList(gp_filter.Controls)
+            old.Dispose()
+        Next
         gp_filter.Controls.Clear()
 
         ' Rows i and i + 16 are added together, giving two columns of 16 slots.
