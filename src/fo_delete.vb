@@ -5,9 +5,9 @@ Public Class fo_delete
         Dim CKS As Integer = ""
         ' The index is sent as two hex digits, so values below 16 get a leading zero.
         If Index_count < 16 Then
-            data_tx = "A55AFFFC0" & Hex(Index_count).ToString
+            data_tx = "A55AFFFC0" & Hex(Index_count)
         Else
-            data_tx = "A55AFFFC" & Hex(Index_count).ToString
+            data_tx = "A55AFFFC" & Hex(Index_count)
         End If
         data_tx = data_tx & "0000000000000000"
         Dim c1 As Integer

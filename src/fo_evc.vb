@@ -141,11 +141,11 @@ Public Class fo_evc
             If (index_checksum = buffer(count_read, 13)) And (buffer(count_read, 2) = CDbl(txt_address.Text) Or CDbl(txt_address.Text) = 0) Then
                 For i = 0 To 13
                     If buffer(count_read, i) < 16 Then
-                        tx_str = tx_str & "0" & Hex(buffer(count_read, i)).ToString & " "
-                        tx_str2 = tx_str2 & "0" & Hex(buffer(count_read, i)).ToString
+                        tx_str = tx_str & "0" & Hex(buffer(count_read, i)) & " "
+                        tx_str2 = tx_str2 & "0" & Hex(buffer(count_read, i))
                     Else
-                        tx_str = tx_str & Hex(buffer(count_read, i)).ToString & " "
-                        tx_str2 = tx_str2 & Hex(buffer(count_read, i)).ToString
+                        tx_str = tx_str & Hex(buffer(count_read, i)) & " "
+                        tx_str2 = tx_str2 & Hex(buffer(count_read, i))
                     End If
                 Next
 
@@ -207,33 +207,33 @@ Public Class fo_evc
                         ' when this reply arrives; without it Timer2 asks for the same slot again.
                         count_rx = buffer(count_read, 5) + 1
                         fo_state.progress_bar_state.Value = fo_state.progress_bar_state.Value + 1
-                        Lb_Org(buffer(count_read, 5)).Text = Hex(buffer(count_read, 6)).ToString
+                        Lb_Org(buffer(count_read, 5)).Text = Hex(buffer(count_read, 6))
                         Lb_sensorID(buffer(count_read, 5)).Text = ""
                         For i = 0 To 3
                             If buffer(count_read, 7 + i) < 16 Then
-                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & "0" & Hex(buffer(count_read, 7 + i)).ToString
+                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & "0" & Hex(buffer(count_read, 7 + i))
                             Else
-                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & Hex(buffer(count_read, 7 + i)).ToString
+                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & Hex(buffer(count_read, 7 + i))
                             End If
                         Next
                     ElseIf buffer(count_read, 4) = 252 Then
-                        Lb_Org(buffer(count_read, 5)).Text = Hex(buffer(count_read, 6)).ToString
+                        Lb_Org(buffer(count_read, 5)).Text = Hex(buffer(count_read, 6))
                         Lb_sensorID(buffer(count_read, 5)).Text = ""
                         For i = 0 To 3
                             If buffer(count_read, 7 + i) < 16 Then
-                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & "0" & Hex(buffer(count_read, 7 + i)).ToString
+                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & "0" & Hex(buffer(count_read, 7 + i))
                             Else
-                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & Hex(buffer(count_read, 7 + i)).ToString
+                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & Hex(buffer(count_read, 7 + i))
                             End If
                         Next
                     ElseIf buffer(count_read, 4) = 253 Then
-                        Lb_Org(buffer(count_read, 5)).Text = Hex(buffer(count_read, 6)).ToString
+                        Lb_Org(buffer(count_read, 5)).Text = Hex(buffer(count_read, 6))
                         Lb_sensorID(buffer(count_read, 5)).Text = ""
                         For i = 0 To 3
                             If buffer(count_read, 7 + i) < 16 Then
-                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & "0" & Hex(buffer(count_read, 7 + i)).ToString
+                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & "0" & Hex(buffer(count_read, 7 + i))
                             Else
-                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & Hex(buffer(count_read, 7 + i)).ToString
+                                Lb_sensorID(buffer(count_read, 5)).Text = Lb_sensorID(buffer(count_read, 5)).Text & Hex(buffer(count_read, 7 + i))
                             End If
                         Next
                         fo_state.Close()
@@ -258,17 +258,17 @@ Public Class fo_evc
                     lbl_ID.Text = ""
                     For i = 0 To 3
                         If buffer(count_read, 4 + i) < 16 Then
-                            lbl_ID.Text = lbl_ID.Text & "0" & Hex(buffer(count_read, 4 + i)).ToString
+                            lbl_ID.Text = lbl_ID.Text & "0" & Hex(buffer(count_read, 4 + i))
                         Else
-                            lbl_ID.Text = lbl_ID.Text & Hex(buffer(count_read, 4 + i)).ToString
+                            lbl_ID.Text = lbl_ID.Text & Hex(buffer(count_read, 4 + i))
                         End If
                     Next
                     fo_TCM.lbl_ID_tcm.Text = lbl_ID.Text
                     ' IDB3 to IDB0 get hex without zero padding, unlike lbl_ID.
-                    IDB3 = Hex(buffer(count_read, 4)).ToString
-                    IDB2 = Hex(buffer(count_read, 5)).ToString
-                    IDB1 = Hex(buffer(count_read, 6)).ToString
-                    IDB0 = Hex(buffer(count_read, 7)).ToString
+                    IDB3 = Hex(buffer(count_read, 4))
+                    IDB2 = Hex(buffer(count_read, 5))
+                    IDB1 = Hex(buffer(count_read, 6))
+                    IDB0 = Hex(buffer(count_read, 7))
                     Timer4.Enabled = True
                     f_read_setting()
                 End If
@@ -419,20 +419,20 @@ Public Class fo_evc
         If CDbl(index) < 16 Then
             ' A slot request is 4 fixed bytes, the slot index, 8 zero bytes and a last byte of
             ' (249 + index) mod 256. For example index 3 gives 0xFC and index 10 gives 0x03.
-            data_tx = "A55AFFFA0" & Hex(index).ToString & "0000000000000000"
+            data_tx = "A55AFFFA0" & Hex(index) & "0000000000000000"
             If CDbl(index) < 7 Then
-                data_tx = data_tx & Hex(249 + CDbl(index)).ToString
+                data_tx = data_tx & Hex(249 + CDbl(index))
             ElseIf CDbl(index) - 7 < 16 Then
-                data_tx = data_tx & "0" & Hex(CDbl(index) - 7).ToString
+                data_tx = data_tx & "0" & Hex(CDbl(index) - 7)
             Else
-                data_tx = data_tx & Hex(CDbl(index) - 7).ToString
+                data_tx = data_tx & Hex(CDbl(index) - 7)
             End If
         Else
-            data_tx = "A55AFFFA" & Hex(index).ToString & "0000000000000000"
+            data_tx = "A55AFFFA" & Hex(index) & "0000000000000000"
             If CDbl(index) - 7 < 16 Then
-                data_tx = data_tx & "0" & Hex(CDbl(index) - 7).ToString
+                data_tx = data_tx & "0" & Hex(CDbl(index) - 7)
             Else
-                data_tx = data_tx & Hex(CDbl(index) - 7).ToString
+                data_tx = data_tx & Hex(CDbl(index) - 7)
             End If
         End If
     End Function
@@ -458,9 +458,9 @@ Public Class fo_evc
         ' The address is appended to every command as the final byte in two hex digits, so it must
         ' lie in 0..255.
         If CDbl(txt_address.Text) < 16 Then
-            data_tx = data_tx & "0" & Hex(txt_address.Text).ToString
+            data_tx = data_tx & "0" & Hex(txt_address.Text)
         Else
-            data_tx = data_tx & Hex(txt_address.Text).ToString
+            data_tx = data_tx & Hex(txt_address.Text)
         End If
 
         ' Index 0 sends raw bytes, one Chr per hex pair. Any other index sends the hex text

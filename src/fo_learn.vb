@@ -10,9 +10,9 @@ Public Class fo_learn
         If (rb_manual.Checked) Then
             ' The slot number is always two hex digits, so 10 gives "0A".
             If (Index_count < 16) Then
-                data_tx = "A55AFFFE0" + Hex$(Index_count).ToString
+                data_tx = "A55AFFFE0" + Hex$(Index_count)
             Else
-                data_tx = "A55AFFFE" + Hex$(Index_count).ToString
+                data_tx = "A55AFFFE" + Hex$(Index_count)
             End If
             If rb_ORG5.Checked = True Then
                 data_tx = data_tx + "05"
@@ -29,9 +29,9 @@ Public Class fo_learn
             data_tx = data_tx + txt_sensorID.Text + "000000"
         ElseIf (rb_learnbt.Checked) Then
             If (Index_count < 16) Then
-                data_tx = "A55AFFFD0" + Hex$(Index_count).ToString
+                data_tx = "A55AFFFD0" + Hex$(Index_count)
             Else
-                data_tx = "A55AFFFD" + Hex$(Index_count).ToString
+                data_tx = "A55AFFFD" + Hex$(Index_count)
             End If
             If rb_ORG5.Checked = True Then
                 data_tx = data_tx + "0500000000000000"

@@ -141,9 +141,8 @@ Module m_setform
         ' Name holds the slot number as text. The click handlers turn it back into an Integer, so
         ' it must stay the bare slot number.
         Lb_channel(index).Name = index
-        ' The string is converted back to a number before 1 is added, so the label shows the
-        ' 1-based channel. For example, index 3 shows "4".
-        Lb_channel(index).Text = index.ToString + 1
+        ' The label shows the 1-based channel. For example, index 3 shows "4".
+        Lb_channel(index).Text = index + 1
         ' Rows are 27 px apart. Labels sit 2 px lower than the text boxes, for example y 133
         ' against 131 for index 3.
         Lb_channel(index).Location = New Point(10, 52 + index * 27)
@@ -152,7 +151,7 @@ Module m_setform
         Lb_channel(index + 16) = New Label
         Lb_channel(index + 16).Name = index + 16
         ' Right block numbering starts at 17. For example, index 3 shows "20".
-        Lb_channel(index + 16).Text = index.ToString + 17
+        Lb_channel(index + 16).Text = index + 17
         Lb_channel(index + 16).Location = New Point(380, 52 + index * 27)
         Lb_channel(index + 16).Size = New Size(20, 20)
 
