@@ -7,7 +7,7 @@ Public Class fo_evc
     Private count_tel As Integer
     Private count_read As Integer
     Private count_wait As Integer
-    Private tx_str_old As String
+    Private rx_str_old As String
     Private count_rx As Integer
     Private mode_sp As Integer
     Dim sw As StreamWriter
@@ -75,22 +75,22 @@ Public Class fo_evc
     End Sub
 
     Public Sub New()
-        Dim a As Object
+        Dim language As Object
         Dim Key As String = "HKEY_LOCAL_MACHINE\SOFTWARE\Dornevia Sensortechnik GmbH\TELBELOR-STC-RS485-EVC"
-        a = My.Computer.Registry.GetValue(Key, "language", Nothing)
+        language = My.Computer.Registry.GetValue(Key, "language", Nothing)
         ' The registry value is matched against four numeric codes; a missing or other value keeps
         ' the system culture. This must run before InitializeComponent so the resources load in
         ' the chosen culture.
-        If (a = 1031) Then
+        If (language = 1031) Then
             ' Sprache Deutsch
             My.Application.ChangeUICulture("de")
-        ElseIf (a = 1033) Then
+        ElseIf (language = 1033) Then
             ' Sprache Englisch / Global
             My.Application.ChangeUICulture("en")
-        ElseIf (a = 1049) Then
+        ElseIf (language = 1049) Then
             ' Sprache Russisch
             My.Application.ChangeUICulture("ru")
-        ElseIf (a = 1036) Then
+        ElseIf (language = 1036) Then
             ' Sprache Französich
             My.Application.ChangeUICulture("fr")
         End If
@@ -116,12 +116,12 @@ Public Class fo_evc
         'Prüfsumme berechen und vergleichen
         '###############################################################################################
 
-        Dim index_checksum As Integer
+        Dim checksum As Integer
         Dim i As Integer
-        Dim tx_str As String = ""
-        Dim tx_str2 As String = ""
+        Dim rx_str As String = ""
+        Dim rx_hex As String = ""
 
-        index_checksum = 0
+        checksum = 0
         On Error Resume Next
         ' Mono never raises SerialPort.DataReceived, so there each tick reads the port itself.
         If SerialPort1.IsOpen And Type.GetType("Mono.Runtime") IsNot Nothing Then SerialPort1_DataReceived(SerialPort1, Nothing)
@@ -131,29 +131,29 @@ Public Class fo_evc
             ' The sum of bytes 2 to 12, skipping the A5 5A header as in the sent commands, is kept
             ' in 0..255 and must equal byte 13. For example 0xFF + 0xF8 = 0x1F7, reduced to 0xF7.
             For i = 2 To 12
-                index_checksum = index_checksum + buffer(count_read, i)
-                If index_checksum > 255 Then
-                    index_checksum = index_checksum - 256
+                checksum = checksum + buffer(count_read, i)
+                If checksum > 255 Then
+                    checksum = checksum - 256
                 End If
             Next i
 
             ' Byte 2 is the sender address. An address of 0 in the text box accepts every address.
-            If (index_checksum = buffer(count_read, 13)) And (buffer(count_read, 2) = CDbl(txt_address.Text) Or CDbl(txt_address.Text) = 0) Then
+            If (checksum = buffer(count_read, 13)) And (buffer(count_read, 2) = CDbl(txt_address.Text) Or CDbl(txt_address.Text) = 0) Then
                 For i = 0 To 13
                     If buffer(count_read, i) < 16 Then
-                        tx_str = tx_str & "0" & Hex(buffer(count_read, i)) & " "
-                        tx_str2 = tx_str2 & "0" & Hex(buffer(count_read, i))
+                        rx_str = rx_str & "0" & Hex(buffer(count_read, i)) & " "
+                        rx_hex = rx_hex & "0" & Hex(buffer(count_read, i))
                     Else
-                        tx_str = tx_str & Hex(buffer(count_read, i)) & " "
-                        tx_str2 = tx_str2 & Hex(buffer(count_read, i))
+                        rx_str = rx_str & Hex(buffer(count_read, i)) & " "
+                        rx_hex = rx_hex & Hex(buffer(count_read, i))
                     End If
                 Next
 
                 ' The first 36 characters cover bytes 0 to 11 at three characters each, so repeats
                 ' that differ only in byte 12 are shown once. Timer3 clears the stored text after
                 ' 500 ms, so a later repeat is shown again.
-                If (Microsoft.VisualBasic.Left(tx_str, 36) <> Microsoft.VisualBasic.Left(tx_str_old, 36)) Then
-                    lb_receive.Items.Add(tx_str & "  " & DateTime.Now)
+                If (Microsoft.VisualBasic.Left(rx_str, 36) <> Microsoft.VisualBasic.Left(rx_str_old, 36)) Then
+                    lb_receive.Items.Add(rx_str & "  " & DateTime.Now)
                     lb_receive.SelectedIndex = lb_receive.Items.Count - 1
                     Me.TextBox2.Text = count_tel.ToString
                     Timer3.Enabled = True
@@ -162,7 +162,7 @@ Public Class fo_evc
                 ' Every valid telegram is logged, including repeats left out of the list. The file
                 ' is opened relative to the working folder for each telegram.
                 Using sw As StreamWriter = File.AppendText("EVC_LOG.txt")
-                    sw.WriteLine(tx_str & "  " & DateTime.Now)
+                    sw.WriteLine(rx_str & "  " & DateTime.Now)
                     sw.Close()
                 End Using
 
@@ -272,12 +272,12 @@ Public Class fo_evc
                     Timer4.Enabled = True
                     f_read_setting()
                 End If
-                ' Characters 17 to 24 of tx_str2 are bytes 8 to 11. They are padded hex in the
+                ' Characters 17 to 24 of rx_hex are bytes 8 to 11. They are padded hex in the
                 ' same form as Lb_sensorID, so a plain string match finds the learned sensor.
                 ' Bytes 4 to 7 go to Db4 down to Db1.
                 If buffer(count_read, 2) = CDbl(txt_address.Text) And Me.rb_Filter.Checked = True Then
                     For i = 0 To 31
-                        If Mid(tx_str2, 17, 8) = Lb_sensorID(i).Text Then
+                        If Mid(rx_hex, 17, 8) = Lb_sensorID(i).Text Then
                             Lb_Db4(i).Text = buffer(count_read, 4)
                             Lb_Db3(i).Text = buffer(count_read, 5)
                             Lb_Db2(i).Text = buffer(count_read, 6)
@@ -285,7 +285,7 @@ Public Class fo_evc
                         End If
                     Next i
                 End If
-                tx_str_old = tx_str
+                rx_str_old = rx_str
             End If
             ' Zeroed start bytes mark the row as free for SerialPort1_DataReceived after wrap.
             For i = 0 To 13
@@ -298,7 +298,7 @@ Public Class fo_evc
 
     Private Sub SerialPort1_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles SerialPort1.DataReceived
         Dim i As Integer
-        Dim tx_bte As Byte
+        Dim rx_byte As Byte
 
         On Error Resume Next
         count_wait = 1
@@ -312,17 +312,17 @@ Public Class fo_evc
                 ' Only '0'-'9' and 'A'-'F' are mapped; for example "F7" gives 15 * 16 + 7 = 247.
                 If mode_sp = 1 Then
                     If data_rx >= 65 And data_rx <= 70 Then
-                        tx_bte = (data_rx - 55) * 16
+                        rx_byte = (data_rx - 55) * 16
                     ElseIf data_rx >= 48 And data_rx <= 57 Then
-                        tx_bte = (data_rx - 48) * 16
+                        rx_byte = (data_rx - 48) * 16
                     End If
                     data_rx = SerialPort1.ReadByte
                     If data_rx >= 65 And data_rx <= 70 Then
-                        tx_bte = tx_bte + (data_rx - 55)
+                        rx_byte = rx_byte + (data_rx - 55)
                     ElseIf data_rx >= 48 And data_rx <= 57 Then
-                        tx_bte = tx_bte + (data_rx - 48)
+                        rx_byte = rx_byte + (data_rx - 48)
                     End If
-                    data_rx = tx_bte
+                    data_rx = rx_byte
                 End If
 
                 ' A telegram starts only after byte 165 and then byte 90 (A5 5A, the same start
@@ -497,11 +497,11 @@ Public Class fo_evc
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        tx_str_old = ""
+        rx_str_old = ""
         Timer3.Enabled = False
     End Sub
 
-    Private Sub bt_send_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_send_set.Click
+    Private Sub bt_send_set_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bt_send_set.Click
         If cb_repeat.Checked = True Then
             If rb_Gateway.Checked = True Then
                 ' The byte after FF FF is FF for gateway and 00 for filter, and the next byte FF

@@ -5,8 +5,8 @@
 Public Class fo_learn
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         On Error Resume Next
-        Dim buf_tmp As Integer, temp_i As Integer
-        buf_tmp = ""
+        Dim checksum As Integer, temp_i As Integer
+        checksum = ""
         If (rb_manual.Checked) Then
             ' The slot number is always two hex digits, so 10 gives "0A".
             If (Index_count < 16) Then
@@ -45,16 +45,16 @@ Public Class fo_learn
         ' FE = 509, and 509 - 256 = 253 (FD). The running sum stays at most 255, so one
         ' subtraction per byte is enough.
         For temp_i = 3 To (Len(data_tx) / 2)
-            buf_tmp = buf_tmp + HexStrToDez(Mid(data_tx, temp_i * 2 - 1, 2))
-            If (buf_tmp > 255) Then
-                buf_tmp = buf_tmp - 256
+            checksum = checksum + HexStrToDez(Mid(data_tx, temp_i * 2 - 1, 2))
+            If (checksum > 255) Then
+                checksum = checksum - 256
             End If
         Next temp_i
         ' The checksum is padded to two hex digits, like the slot number.
-        If (buf_tmp < 16) Then
-            data_tx = data_tx + "0" + Hex$(buf_tmp)
+        If (checksum < 16) Then
+            data_tx = data_tx + "0" + Hex$(checksum)
         Else
-            data_tx = data_tx + Hex$(buf_tmp)
+            data_tx = data_tx + Hex$(checksum)
         End If
 
         ' data_tx is complete, checksum included, before the send.
@@ -104,11 +104,11 @@ Public Class fo_learn
         rb_learnbt.Checked = True
     End Sub
 
-    Private Sub RadioButton2_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_learnbt.CheckedChanged
+    Private Sub rb_learnbt_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_learnbt.CheckedChanged
         txt_sensorID.Enabled = False
     End Sub
 
-    Private Sub RadioButton1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_manual.CheckedChanged
+    Private Sub rb_manual_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb_manual.CheckedChanged
         txt_sensorID.Enabled = True
     End Sub
 End Class
