@@ -2,7 +2,7 @@ Public Class fo_delete
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) _
         Handles OK_Button.Click
         On Error Resume Next
-        Dim CKS As Integer = ""
+        Dim CKS As Integer
         ' The index is sent as two hex digits, so values below 16 get a leading zero.
         If Index_count < 16 Then
             data_tx = "A55AFFFC0" & Hex(Index_count)

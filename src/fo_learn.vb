@@ -6,7 +6,6 @@ Public Class fo_learn
     Private Sub OK_Button_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OK_Button.Click
         On Error Resume Next
         Dim checksum As Integer, temp_i As Integer
-        checksum = ""
         If (rb_manual.Checked) Then
             ' The slot number is always two hex digits, so 10 gives "0A".
             If (Index_count < 16) Then

@@ -323,13 +323,10 @@ Module m_setform
 
         ' The cast holds because this handler is only attached to Buttons.
         Dim MyButton As Button = sender
-        Dim index As Integer
-        ' Name was set to the slot number, so this yields 0 to 31.
-        index = MyButton.Name
 
-        ' Index_count is set before the dialog is shown, so the dialog can read which channel to
-        ' teach in.
-        Index_count = index
+        ' Name was set to the slot number, 0 to 31. Index_count is set before the dialog is shown,
+        ' so the dialog can read which channel to teach in.
+        Index_count = MyButton.Name
 
         fo_learn.Show()
     End Sub
@@ -338,12 +335,10 @@ Module m_setform
         On Error Resume Next
 
         Dim MyButton As Button = sender
-        Dim index As Integer
-        index = MyButton.Name
 
         ' Index_count is set before the dialog is shown, so the dialog can read which channel to
         ' remove.
-        Index_count = index
+        Index_count = MyButton.Name
 
         fo_delete.Show()
     End Sub
