@@ -26,11 +26,8 @@ Module m_setform
         On Error Resume Next
 
         For set_it As Integer = 0 To 5
-            ' Removes and disposes the old headers before they are rebuilt, so calling this again
-            ' after a language change neither stacks duplicate labels nor keeps their handles.
-            For Each old As Control In New Collections.ArrayList(fo_evc.gp_filter.Controls)
-                old.Dispose()
-            Next
+            ' Removes the old headers before they are rebuilt, so calling this again after a
+            ' language change does not stack duplicate labels.
             fo_evc.gp_filter.Controls.Clear()
         Next set_it
 
